@@ -1,0 +1,62 @@
+Public Class SmartPadFormTests
+
+    Public Sub New()
+        ' File > Save, Close and closing the form write test.txt in the current directory.
+        Environment.CurrentDirectory = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+    End Sub
+
+    ''' <summary>
+    ''' Answers the modal dialogs that come next, one reply each: "Button" clicks that button,
+    ''' "Button=text" first types the text into the dialog's empty text box or combo box.
+    ''' </summary>
+    Private Shared Sub Answer(ParamArray replies() As String)
+        Dim queue As New Queue(Of String)(replies)
+        Dim answered As Form = Nothing
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                For Each dialog As Form In Application.OpenForms
+                    If dialog.Modal And dialog IsNot answered Then
+                        answered = dialog
+                        Dim reply() As String = queue.Dequeue().Split("="c)
+                        For Each c As Control In dialog.Controls
+                            If reply.Length > 1 And (TypeOf c Is TextBox Or TypeOf c Is ComboBox) And c.Text = "" Then c.Text = reply(1)
+                        Next
+                        For Each c As Control In dialog.Controls
+                            If TypeOf c Is Button And c.Text = reply(0) Then CType(c, Button).PerformClick()
+                        Next
+                        If queue.Count = 0 Then timer.Stop()
+                        Exit For
+                    End If
+                Next
+            End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>Starts the form, choosing the file in the open dialog at load, or Cancel without one.</summary>
+    Private Shared Function Start(Optional fileName As String = Nothing) As SmartPad2.SmartPadForm
+        Answer(If(fileName Is Nothing, "Cancel", "Open=" & Path.GetFullPath(fileName)))
+        Dim form As New SmartPad2.SmartPadForm
+        form.Show()
+        Return form
+    End Function
+
+    ''' <summary>Each tab as "name:text".</summary>
+    Private Shared Function Tabs(form As SmartPad2.SmartPadForm) As String()
+        Return form.SmartPadTabControl.TabPages.Cast(Of TabPage)().Select(Function(p) p.Text & ":" & p.Controls(0).Text).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub StartLoadsEachSectionIntoATabAndCancelLeavesTabOne()
+        File.WriteAllText("notes.txt", "||Alpha" & vbCrLf & "a1" & vbCrLf & "a2" & vbCrLf & "||Beta" & vbCrLf & "||Gamma" & vbCrLf & "g" & vbCrLf)
+        Using form = Start("notes.txt")
+            Assert.Equal({"Alpha:a1" & vbCrLf & "a2" & vbCrLf, "Beta:", "Gamma:g" & vbCrLf}, Tabs(form))
+            Assert.Same(form.TabPageOne, form.SmartPadTabControl.TabPages(0))
+            Assert.Same(form.MainTextBox, form.TabPageOne.Controls(0))
+        End Using
+        Using form = Start()
+            Assert.Equal({"One:"}, Tabs(form))
+        End Using
+    End Sub
+
+End Class
