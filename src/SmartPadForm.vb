@@ -231,7 +231,6 @@ Public Class SmartPadForm
 
     Private Sub SmartPadForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         WriteData()
-        Application.Exit()
     End Sub
 
     Private Sub FileCloseMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileCloseMenuItem.Click

@@ -59,4 +59,20 @@ Public Class SmartPadFormTests
         End Using
     End Sub
 
+
+    <Fact>
+    Public Sub FileCloseAndClosingTheFormWriteEveryTab()
+        File.WriteAllText("notes.txt", "||A" & vbCrLf & "a" & vbCrLf & "||B" & vbCrLf & "b" & vbCrLf)
+        ' Run as Main runs it: Application.Exit ends the message loop.
+        Answer("Open=" & Path.GetFullPath("notes.txt"))
+        Dim form As New SmartPad2.SmartPadForm
+        AddHandler form.Load, Sub() form.BeginInvoke(New MethodInvoker(AddressOf form.FileCloseMenuItem.PerformClick))
+        Application.Run(form)
+        Assert.Equal(File.ReadAllText("notes.txt"), File.ReadAllText("test.txt"))
+        Assert.True(form.IsDisposed)
+        File.Delete("test.txt")
+        Start().Close()
+        Assert.Equal("||One" & vbCrLf & vbCrLf, File.ReadAllText("test.txt"))
+    End Sub
+
 End Class
