@@ -105,7 +105,7 @@ Public Class SmartPadForm
 
         While sr.Peek <> -1
             intChar = sr.Read
-            strTemp += Chr(intChar)
+            strTemp += ChrW(intChar)
             If intChar = 10 Then
                 Exit While
             End If

@@ -48,9 +48,9 @@ Public Class SmartPadFormTests
 
     <Fact>
     Public Sub StartLoadsEachSectionIntoATabAndCancelLeavesTabOne()
-        File.WriteAllText("notes.txt", "||Alpha" & vbCrLf & "a1" & vbCrLf & "a2" & vbCrLf & "||Beta" & vbCrLf & "||Gamma" & vbCrLf & "g" & vbCrLf)
+        File.WriteAllText("notes.txt", "||Alpha" & vbCrLf & "a1" & vbCrLf & "milk €1" & vbCrLf & "||Beta" & vbCrLf & "||Gamma" & vbCrLf & "g" & vbCrLf)
         Using form = Start("notes.txt")
-            Assert.Equal({"Alpha:a1" & vbCrLf & "a2" & vbCrLf, "Beta:", "Gamma:g" & vbCrLf}, Tabs(form))
+            Assert.Equal({"Alpha:a1" & vbCrLf & "milk €1" & vbCrLf, "Beta:", "Gamma:g" & vbCrLf}, Tabs(form))
             Assert.Same(form.TabPageOne, form.SmartPadTabControl.TabPages(0))
             Assert.Same(form.MainTextBox, form.TabPageOne.Controls(0))
         End Using
