@@ -247,6 +247,18 @@ Public Class SmartPadForm
         End If
     End Sub
 
+    Private Sub MainToolBar_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles MainToolBar.ButtonClick
+        If e.Button Is FileSaveToolBarButton Then
+            FileSaveMenuItem_Click(sender, e)
+        ElseIf e.Button Is EditCutToolBarButton Then
+            EditCutMenuItem_Click(sender, e)
+        ElseIf e.Button Is EditCopyToolBarButton Then
+            EditCopyMenuItem_Click(sender, e)
+        ElseIf e.Button Is EditPasteToolBarButton Then
+            EditPasteMenuItem_Click(sender, e)
+        End If
+    End Sub
+
     Private Sub AddTab(ByVal text As String, ByVal tabName As String, ByVal lFirst As Boolean)
         Dim tpNew As System.Windows.Forms.TabPage
         Dim tbNew As System.Windows.Forms.TextBox

@@ -75,4 +75,23 @@ Public Class SmartPadFormTests
         Assert.Equal("||One" & vbCrLf & vbCrLf, File.ReadAllText("test.txt"))
     End Sub
 
+
+    <Fact>
+    Public Sub ToolBarSaveCutCopyAndPasteDoWhatTheirMenuItemsDo()
+        Using form = Start()
+            Dim click = Sub(button As ToolBarButton) GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.MainToolBar, {New ToolBarButtonClickEventArgs(button)})
+            form.MainTextBox.Text = "ab"
+            form.MainTextBox.Select(0, 1)
+            click(form.EditCutToolBarButton)
+            Assert.Equal("b", form.MainTextBox.Text)
+            click(form.EditPasteToolBarButton)
+            Assert.Equal("ab", form.MainTextBox.Text)
+            form.MainTextBox.Select(1, 1)
+            click(form.EditCopyToolBarButton)
+            Assert.Equal("b", Clipboard.GetText())
+            click(form.FileSaveToolBarButton)
+            Assert.Equal("||One" & vbCrLf & "ab" & vbCrLf, File.ReadAllText("test.txt"))
+        End Using
+    End Sub
+
 End Class
