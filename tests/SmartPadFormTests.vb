@@ -46,6 +46,11 @@ Public Class SmartPadFormTests
         Return form.SmartPadTabControl.TabPages.Cast(Of TabPage)().Select(Function(p) p.Text & ":" & p.Controls(0).Text).ToArray()
     End Function
 
+    ''' <summary>Raises a control's event as a user's click does, through its protected On method.</summary>
+    Private Shared Sub Raise(control As Control, method As String, e As EventArgs)
+        control.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {e})
+    End Sub
+
     <Fact>
     Public Sub StartLoadsEachSectionIntoATabAndCancelLeavesTabOne()
         File.WriteAllText("notes.txt", "||Alpha" & vbCrLf & "a1" & vbCrLf & "milk €1" & vbCrLf & "||Beta" & vbCrLf & "||Gamma" & vbCrLf & "g" & vbCrLf)
@@ -58,7 +63,6 @@ Public Class SmartPadFormTests
             Assert.Equal({"One:"}, Tabs(form))
         End Using
     End Sub
-
 
     <Fact>
     Public Sub FileCloseAndClosingTheFormWriteEveryTab()
@@ -75,11 +79,10 @@ Public Class SmartPadFormTests
         Assert.Equal("||One" & vbCrLf & vbCrLf, File.ReadAllText("test.txt"))
     End Sub
 
-
     <Fact>
     Public Sub ToolBarSaveCutCopyAndPasteDoWhatTheirMenuItemsDo()
         Using form = Start()
-            Dim click = Sub(button As ToolBarButton) GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.MainToolBar, {New ToolBarButtonClickEventArgs(button)})
+            Dim click = Sub(button As ToolBarButton) Raise(form.MainToolBar, "OnButtonClick", New ToolBarButtonClickEventArgs(button))
             form.MainTextBox.Text = "ab"
             form.MainTextBox.Select(0, 1)
             click(form.EditCutToolBarButton)
@@ -91,6 +94,113 @@ Public Class SmartPadFormTests
             Assert.Equal("b", Clipboard.GetText())
             click(form.FileSaveToolBarButton)
             Assert.Equal("||One" & vbCrLf & "ab" & vbCrLf, File.ReadAllText("test.txt"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EditCutCopyAndDeleteActOnTheSelectionInTheSelectedTab()
+        File.WriteAllText("notes.txt", "||A" & vbCrLf & "||B" & vbCrLf & "one two three")
+        Using form = Start("notes.txt")
+            form.SmartPadTabControl.SelectedIndex = 1
+            Dim box = CType(form.SmartPadTabControl.SelectedTab.Controls(0), TextBox)
+            Clipboard.SetText("x")
+            box.Select(3, 0)
+            form.EditCutMenuItem.PerformClick()
+            form.EditCopyMenuItem.PerformClick()
+            form.EditDeleteMenuItem.PerformClick()
+            Assert.Equal("one two three", box.Text)
+            Assert.Equal("x", Clipboard.GetText())
+            box.Select(0, 4)
+            form.EditCopyMenuItem.PerformClick()
+            Assert.Equal("one two three", box.Text)
+            Assert.Equal("one ", Clipboard.GetText())
+            box.Select(4, 4)
+            form.EditCutMenuItem.PerformClick()
+            Assert.Equal("one three", box.Text)
+            Assert.Equal("two ", Clipboard.GetText())
+            box.Select(0, 4)
+            form.EditDeleteMenuItem.PerformClick()
+            Assert.Equal("three", box.Text)
+            Assert.Equal("one ", Clipboard.GetText())
+            Assert.Equal("", form.MainTextBox.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EditPasteAsksBeforePastingOverASelection()
+        Using form = Start()
+            Dim box = form.MainTextBox
+            box.Text = "abc"
+            Clipboard.SetText("X")
+            box.Select(1, 0)
+            form.EditPasteMenuItem.PerformClick()
+            Assert.Equal("aXbc", box.Text)
+            box.Select(1, 2)
+            Answer("Yes")
+            form.EditPasteMenuItem.PerformClick()
+            Assert.Equal("aXc", box.Text)
+            box.Select(0, 1)
+            Answer("No")
+            form.EditPasteMenuItem.PerformClick()
+            Assert.Equal("aXXc", box.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EditFontGivesMainTextBoxTheChosenFontAndColour()
+        Using form = Start()
+            form.FontDialog1.Font = New Drawing.Font(form.MainTextBox.Font.FontFamily, 14, Drawing.FontStyle.Bold)
+            form.FontDialog1.Color = Drawing.Color.Red
+            Answer("OK")
+            form.EditFontMenuItem.PerformClick()
+            Assert.Equal(14, form.MainTextBox.Font.Size)
+            Assert.True(form.MainTextBox.Font.Bold)
+            Assert.Equal(Drawing.Color.Red.ToArgb(), form.MainTextBox.ForeColor.ToArgb())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TopicAddChangeAndDeleteTabs()
+        Using form = Start()
+            Answer("OK", "OK=Notes")
+            form.TopicAddMenuItem.PerformClick()
+            Assert.Equal({"One:", "Notes:"}, Tabs(form))
+            Assert.Equal(1, form.SmartPadTabControl.SelectedIndex)
+            form.SmartPadTabControl.SelectedIndex = 0
+            Answer("OK=Ideas")
+            form.TopicChangeMenuItem.PerformClick()
+            Assert.Equal({"Ideas:", "Notes:"}, Tabs(form))
+            form.TopicDeleteMenuItem.PerformClick()
+            Assert.Equal({"Ideas:", "Notes:"}, Tabs(form))
+            form.SmartPadTabControl.SelectedIndex = 1
+            form.TopicDeleteMenuItem.PerformClick()
+            Assert.Equal({"Ideas:"}, Tabs(form))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FileSaveWritesEveryTabAndTheNextStartReadsThemBack()
+        File.WriteAllText("notes.txt", "||A" & vbCrLf & "a" & vbCrLf & "||B" & vbCrLf & "b1" & vbCrLf & "b2" & vbCrLf)
+        Using form = Start("notes.txt")
+            form.MainTextBox.Text = "first"
+            form.FileSaveMenuItem.PerformClick()
+        End Using
+        Assert.Equal("||A" & vbCrLf & "first" & vbCrLf & "||B" & vbCrLf & "b1" & vbCrLf & "b2" & vbCrLf, File.ReadAllText("test.txt"))
+        Using form = Start("test.txt")
+            Assert.Equal({"A:first" & vbCrLf, "B:b1" & vbCrLf & "b2" & vbCrLf}, Tabs(form))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClickingATabPutsTheCaretAtTheEndOfItsTextBox()
+        File.WriteAllText("notes.txt", "||A" & vbCrLf & "a" & vbCrLf & "||B" & vbCrLf & "bb" & vbCrLf)
+        Using form = Start("notes.txt")
+            form.SmartPadTabControl.SelectedIndex = 1
+            Dim box = CType(form.SmartPadTabControl.SelectedTab.Controls(0), TextBox)
+            box.Select(0, 0)
+            Raise(form.SmartPadTabControl, "OnClick", EventArgs.Empty)
+            Assert.True(box.Focused)
+            Assert.Equal(4, box.SelectionStart)
         End Using
     End Sub
 
