@@ -2,6 +2,9 @@ Imports System.IO
 
 Public Class SmartPadForm
 
+    ' The file chosen at start, which Save and Close write back; test.txt when none was chosen.
+    Private strFileName As String = "test.txt"
+
     ''' <summary>
     ''' Clipboard access and the common dialogs need a single-threaded apartment.
     ''' </summary>
@@ -37,45 +40,46 @@ Public Class SmartPadForm
         dlgOpen.DefaultExt = "*.txt"
         dlgOpen.Filter = "TXT Files|*.txt"
         If dlgOpen.ShowDialog() = DialogResult.OK And dlgOpen.FileName.Length > 0 Then
-            Dim strm As StreamReader = File.OpenText(dlgOpen.FileName)
-            strLine = ""
-            strTabData = ""
-            strTabName = ""
-            ' strTabName collects the body text of the current section, and strLine holds the name
-            ' from the most recent header.
-            strTabName = GetLine(strm)
-            While strm.Peek <> -1
-                If strTabName.StartsWith("||") Then
-                    If strLine <> "" Then
-                        ' A header directly followed by another header gives a tab with empty
-                        ' text.
-                        AddTab("", strLine, lFirst)
-                        lFirst = False
-                    End If
-                    ' The header keeps its CR LF from GetLine, so StripCR removes it after the
-                    ' marker is cut off.
-                    strLine = StripCR(strTabName.Substring(2))
-                    strTabName = GetLine(strm)
-                    strTabData = ""
-                Else
-                    strTabData = GetLine(strm)
-                    If strTabData.StartsWith("||") Then
-                        AddTab(strTabName, strLine, lFirst)
-                        strTabName = strTabData
-                        lFirst = False
-                        strLine = ""
+            strFileName = dlgOpen.FileName
+            Using strm As StreamReader = File.OpenText(dlgOpen.FileName)
+                strLine = ""
+                strTabData = ""
+                strTabName = ""
+                ' strTabName collects the body text of the current section, and strLine holds the name
+                ' from the most recent header.
+                strTabName = GetLine(strm)
+                While strm.Peek <> -1
+                    If strTabName.StartsWith("||") Then
+                        If strLine <> "" Then
+                            ' A header directly followed by another header gives a tab with empty
+                            ' text.
+                            AddTab("", strLine, lFirst)
+                            lFirst = False
+                        End If
+                        ' The header keeps its CR LF from GetLine, so StripCR removes it after the
+                        ' marker is cut off.
+                        strLine = StripCR(strTabName.Substring(2))
+                        strTabName = GetLine(strm)
+                        strTabData = ""
                     Else
-                        ' Body lines keep their own line endings, so the text box gets the section
-                        ' text with its line breaks as read.
-                        strTabName += strTabData
+                        strTabData = GetLine(strm)
+                        If strTabData.StartsWith("||") Then
+                            AddTab(strTabName, strLine, lFirst)
+                            strTabName = strTabData
+                            lFirst = False
+                            strLine = ""
+                        Else
+                            ' Body lines keep their own line endings, so the text box gets the section
+                            ' text with its line breaks as read.
+                            strTabName += strTabData
+                        End If
                     End If
+                End While
+                ' The last section has no following header, so it is added here after the loop.
+                If strLine <> "" Then
+                    AddTab(strTabName, strLine, lFirst)
                 End If
-            End While
-            ' The last section has no following header, so it is added here after the loop.
-            If strLine <> "" Then
-                AddTab(strTabName, strLine, lFirst)
-            End If
-            strm.Close()
+            End Using
         End If
         SmartPadTabControl.SelectedIndex = 0
         MainTextBox.Focus()
@@ -316,9 +320,8 @@ Public Class SmartPadForm
         Dim i As Short
         Dim tbTemp As System.Windows.Forms.TextBox
         Dim tpTemp As System.Windows.Forms.Control
-        ' Always writes to test.txt in the current directory, replacing it, not to the file that
-        ' was opened.
-        Dim stw As StreamWriter = System.IO.File.CreateText("test.txt")
+        ' Replaces the file opened at start, or test.txt in the current directory when none was.
+        Dim stw As StreamWriter = System.IO.File.CreateText(strFileName)
 
         For i = 0 To CShort(SmartPadTabControl.Controls.Count - 1)
             tpTemp = SmartPadTabControl.Controls.Item(i)

@@ -1,7 +1,7 @@
 Public Class SmartPadFormTests
 
     Public Sub New()
-        ' File > Save, Close and closing the form write test.txt in the current directory.
+        ' Save, Close and closing the form write test.txt in the current directory when no file was opened.
         Environment.CurrentDirectory = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
     End Sub
 
@@ -72,9 +72,9 @@ Public Class SmartPadFormTests
         Dim form As New SmartPad2.SmartPadForm
         AddHandler form.Load, Sub() form.BeginInvoke(New MethodInvoker(AddressOf form.FileCloseMenuItem.PerformClick))
         Application.Run(form)
-        Assert.Equal(File.ReadAllText("notes.txt"), File.ReadAllText("test.txt"))
+        Assert.Equal("||A" & vbCrLf & "a" & vbCrLf & "||B" & vbCrLf & "b" & vbCrLf, File.ReadAllText("notes.txt"))
         Assert.True(form.IsDisposed)
-        File.Delete("test.txt")
+        Assert.False(File.Exists("test.txt"))
         Start().Close()
         Assert.Equal("||One" & vbCrLf & vbCrLf, File.ReadAllText("test.txt"))
     End Sub
@@ -185,8 +185,8 @@ Public Class SmartPadFormTests
             form.MainTextBox.Text = "first"
             form.FileSaveMenuItem.PerformClick()
         End Using
-        Assert.Equal("||A" & vbCrLf & "first" & vbCrLf & "||B" & vbCrLf & "b1" & vbCrLf & "b2" & vbCrLf, File.ReadAllText("test.txt"))
-        Using form = Start("test.txt")
+        Assert.Equal("||A" & vbCrLf & "first" & vbCrLf & "||B" & vbCrLf & "b1" & vbCrLf & "b2" & vbCrLf, File.ReadAllText("notes.txt"))
+        Using form = Start("notes.txt")
             Assert.Equal({"A:first" & vbCrLf, "B:b1" & vbCrLf & "b2" & vbCrLf}, Tabs(form))
         End Using
     End Sub
