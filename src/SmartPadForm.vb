@@ -30,9 +30,9 @@ Public Class SmartPadForm
     Private Sub SmartPadForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim dlgOpen As New OpenFileDialog
+        Dim strTabName As String
         Dim strLine As String
         Dim strTabData As String
-        Dim strTabName As String
         ' The first section fills the designer tab and its MainTextBox instead of adding a new
         ' page.
         Dim lFirst As Boolean = True
@@ -42,42 +42,40 @@ Public Class SmartPadForm
         If dlgOpen.ShowDialog() = DialogResult.OK And dlgOpen.FileName.Length > 0 Then
             strFileName = dlgOpen.FileName
             Using strm As StreamReader = File.OpenText(dlgOpen.FileName)
+                strTabName = ""
                 strLine = ""
                 strTabData = ""
-                strTabName = ""
-                ' strTabName collects the body text of the current section, and strLine holds the name
-                ' from the most recent header.
-                strTabName = GetLine(strm)
+                strTabData = GetLine(strm)
                 While strm.Peek <> -1
-                    If strTabName.StartsWith("||") Then
-                        If strLine <> "" Then
+                    If strTabData.StartsWith("||") Then
+                        If strTabName <> "" Then
                             ' A header directly followed by another header gives a tab with empty
                             ' text.
-                            AddTab("", strLine, lFirst)
+                            AddTab("", strTabName, lFirst)
                             lFirst = False
                         End If
                         ' The header keeps its CR LF from GetLine, so StripCR removes it after the
                         ' marker is cut off.
-                        strLine = StripCR(strTabName.Substring(2))
-                        strTabName = GetLine(strm)
-                        strTabData = ""
-                    Else
+                        strTabName = StripCR(strTabData.Substring(2))
                         strTabData = GetLine(strm)
-                        If strTabData.StartsWith("||") Then
-                            AddTab(strTabName, strLine, lFirst)
-                            strTabName = strTabData
+                        strLine = ""
+                    Else
+                        strLine = GetLine(strm)
+                        If strLine.StartsWith("||") Then
+                            AddTab(strTabData, strTabName, lFirst)
+                            strTabData = strLine
                             lFirst = False
-                            strLine = ""
+                            strTabName = ""
                         Else
                             ' Body lines keep their own line endings, so the text box gets the section
                             ' text with its line breaks as read.
-                            strTabName += strTabData
+                            strTabData += strLine
                         End If
                     End If
                 End While
                 ' The last section has no following header, so it is added here after the loop.
-                If strLine <> "" Then
-                    AddTab(strTabName, strLine, lFirst)
+                If strTabName <> "" Then
+                    AddTab(strTabData, strTabName, lFirst)
                 End If
             End Using
         End If
