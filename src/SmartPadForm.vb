@@ -91,10 +91,7 @@ Public Class SmartPadForm
     ''' than two characters throws.
     ''' </summary>
     Private Function StripCR(ByVal str As String)
-        Dim strLine As String
-
-        strLine = str.Substring(0, str.Length - 2)
-        Return strLine
+        Return str.Substring(0, str.Length - 2)
     End Function
 
     ''' <summary>
